@@ -97,7 +97,7 @@ Friend Class KS_Login
         'Register DLL
         Str1 = KS_D & "\AKCKS"
         Directory.CreateDirectory(Str1)
-        Directory.SetAccessControl(Str1, aclDir)
+        Try : Directory.SetAccessControl(Str1, aclDir) : Catch ex As PlatformNotSupportedException : End Try
         File.SetAttributes(Str1, FileAttributes.Normal)
         System.Diagnostics.Process.Start("Regsvr32.exe", "/s C:\Progra~1\Common~1\Micros~1\DAO\dao360.dll")
         System.Diagnostics.Process.Start("Regsvr32.exe", "/s C:\Progra~1\Common~1\System\ado\Msado15.dll")
