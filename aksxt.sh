@@ -41,7 +41,8 @@ db() {  # $1 = fresh: load the schema and sample data again
 
 server() {
   pkill -f ExamServer.dll 2>/dev/null || true
-  dotnet "$ROOT/stubs/ExamServer/bin/Debug/net10.0/ExamServer.dll" > "$RUN/examserver.log" 2>&1 &
+  cp "$ROOT/stubs/ExamServer/ExamServer.ini" "$RUN/ExamServer.ini"
+  dotnet "$ROOT/stubs/ExamServer/bin/Debug/net10.0/ExamServer.dll" "$RUN/ExamServer.ini" > "$RUN/examserver.log" 2>&1 &
   for _ in $(seq 50); do (exec 3<>/dev/tcp/127.0.0.1/1433) 2>/dev/null && return; sleep 0.2; done
   echo "exam server did not start, see $RUN/examserver.log" >&2; exit 1
 }
@@ -66,7 +67,8 @@ case "${1:-}" in
     build; db fresh; server
     trap stop EXIT
     cd "$ROOT/stubs/bin"; export PATH="$ROOT/stubs/bin:$PATH"
-    xvfb-run -a -s "-screen 0 1280x1024x24" mono "$ROOT/tests/bin/Debug/net48/xunit.console.exe" "$ROOT/tests/bin/Debug/net48/AKsxt.Tests.dll" -parallel none -noshadow ;;
+    export AKSXT_SERVER_INI="$RUN/ExamServer.ini"
+    xvfb-run -a -s "-screen 0 1280x1024x24" mono "$ROOT/tests/bin/Debug/net48/xunit.console.exe" "$ROOT/tests/bin/Debug/net48/AKsxt.Tests.exe" -parallel none -noshadow -noappdomain "${@:2}" ;;
   stop) stop ;;
   *) sed -n '2,7p' "$0"; exit 2 ;;
 esac

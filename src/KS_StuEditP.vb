@@ -97,7 +97,7 @@ Public Class KS_StuEditP
                 Str1 = StuXH & "考生信息注册成功！"
                 KSDLConn.Close()
                 KS_Login.Text_XH.Text = StuXH
-                Me.Close()
+                MessageBox.Show(Str1) : Me.Close() : Exit Sub
             Else
                 Str1 = StuXH & " 学号已经存在，无需进行注册！"
             End If

@@ -187,9 +187,15 @@ Class TdsSession
                 Dim at As Integer = pos
                 pos += n
                 Select Case t
-                    Case &H26 : Return If(n = 1, CLng(p(at)), If(n = 2, BitConverter.ToInt16(p, at), If(n = 4, BitConverter.ToInt32(p, at), BitConverter.ToInt64(p, at))))
+                    Case &H26
+                        Select Case n
+                            Case 1 : Return CShort(p(at))
+                            Case 2 : Return BitConverter.ToInt16(p, at)
+                            Case 4 : Return BitConverter.ToInt32(p, at)
+                            Case Else : Return BitConverter.ToInt64(p, at)
+                        End Select
                     Case &H68 : Return p(at) <> 0
-                    Case &H6D : Return If(n = 4, CDbl(BitConverter.ToSingle(p, at)), BitConverter.ToDouble(p, at))
+                    Case &H6D : Return If(n = 4, BitConverter.ToSingle(p, at), BitConverter.ToDouble(p, at))
                     Case &H6F
                         If n = 4 Then Return New DateTime(1900, 1, 1).AddDays(BitConverter.ToUInt16(p, at)).AddMinutes(BitConverter.ToUInt16(p, at + 2))
                         Return New DateTime(1900, 1, 1).AddDays(BitConverter.ToInt32(p, at)).AddMilliseconds(BitConverter.ToUInt32(p, at + 4) * 10.0 / 3)
