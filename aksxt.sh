@@ -68,7 +68,13 @@ case "${1:-}" in
     trap stop EXIT
     cd "$ROOT/stubs/bin"; export PATH="$ROOT/stubs/bin:$PATH"
     export AKSXT_SERVER_INI="$RUN/ExamServer.ini"
-    xvfb-run -a -s "-screen 0 1280x1024x24" mono "$ROOT/tests/bin/Debug/net48/xunit.console.exe" "$ROOT/tests/bin/Debug/net48/AKsxt.Tests.exe" -parallel none -noshadow -noappdomain "${@:2}" ;;
+    rc=0
+    xvfb-run -a -s "-screen 0 1280x1024x24" mono "$ROOT/tests/bin/Debug/net48/xunit.console.exe" "$ROOT/tests/bin/Debug/net48/AKsxt.Tests.exe" \
+      -parallel none -noshadow -noappdomain "${@:2}" | tee "$RUN/tests.log" || rc=$?
+    # The plain closing line: N passed, N failed.
+    sed -n 's/.*Total: \([0-9]*\), Errors: \([0-9]*\), Failed: \([0-9]*\), Skipped: \([0-9]*\).*/\1 \2 \3 \4/p' "$RUN/tests.log" |
+      while read -r t e f s; do echo "$((t - e - f - s)) passed, $((e + f)) failed, $s skipped"; done
+    exit $rc ;;
   stop) stop ;;
   *) sed -n '2,7p' "$0"; exit 2 ;;
 esac

@@ -376,7 +376,7 @@ NoDB:
                 KSCmd.ExecuteNonQuery() : KSDLConn.Close()
                 '删除上次生成的文件
                 DelAFile(Me.Handle.ToInt32, KS_Path)
-                MakeSJH() : MakeTDS() : TakeFile()
+                MakeSJH() : MakeTDS() : TakeFile() : DS_Clear()
                 KS_HLP1.Show() : Me.Close() : Exit Sub
             Case "1", "6", "7" '1=没有到开考时间，可以登陆；6=暂停考试，可以登陆；7=禁止考试，也可以登录考试。
                 Btn_StuEditP.Visible = False
@@ -391,6 +391,7 @@ NoDB:
                         Lb_info.Text = "重新生成考生文件夹 " & KS_Path & "！  " : Lb_info.Refresh()
                         TakeFile()
                     End If
+                    DS_Clear()
                     Me.Hide()
                     If KS_STATE = "1" Then KS_HLP1.Show() Else KS_Over.Show()
                     Me.Close()
@@ -428,7 +429,7 @@ NoDB:
         Lb_info.Text = "正在抽取考试试卷，请稍候...  "
 
         DelAFile(Me.Handle.ToInt32, KS_Path)
-        MakeSJH() : MakeTDS() : TakeFile()
+        MakeSJH() : MakeTDS() : TakeFile() : DS_Clear()
         KS_HLP1.Show() : Me.Close()
 
     End Sub

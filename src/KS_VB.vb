@@ -109,7 +109,7 @@ Partial Class KS_VB
 
                 ' m 0..2 pairs question types 4..6 with KS_opFN(m), KS_opID(m) and FT(m).
                 For m = 0 To 2
-                    If KS_TM(m + 3) AndAlso System.IO.File.Exists(KS_opFN(m)) Then
+                    If KS_TM(m + 4) AndAlso System.IO.File.Exists(KS_opFN(m)) Then
                         FT0 = System.IO.File.GetLastWriteTime(KS_opFN(m))
                         ' FT(m) starts at the default Date, so the first check uploads any
                         ' existing file; later checks upload only if the file was written again.

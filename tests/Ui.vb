@@ -97,7 +97,7 @@ Friend Module Ui
                 ' Closed default instances start anew, as in a new run of the program.
                 For Each fi As FieldInfo In GetType(Global.AKsxt.My.MyProject.MyForms).GetFields(BindingFlags.Public Or BindingFlags.Instance)
                     Dim f As Form = TryCast(fi.GetValue(Forms), Form)
-                    If f IsNot Nothing AndAlso Not f.Visible AndAlso fi.Name <> "m_KS_View" Then fi.SetValue(Forms, Nothing)
+                    If f IsNot Nothing AndAlso Not f.Visible Then fi.SetValue(Forms, Nothing)
                 Next
             End Sub)
     End Sub
@@ -123,6 +123,11 @@ Friend Module Ui
             End Sub)
         WaitFor(Function() Forms.KS_Login.Lb_info.Text <> "" AndAlso Not Application.OpenForms.Cast(Of Form).Any(Function(f) f.GetType().Name = "MessageBoxForm"))
     End Sub
+
+    ''' <summary>Calls one of a form's own handlers or subs by name.</summary>
+    Function Handler(ByVal target As Object, ByVal name As String, ParamArray args() As Object) As Object
+        Return target.GetType().GetMethod(name, BindingFlags.NonPublic Or BindingFlags.Public Or BindingFlags.Instance).Invoke(target, args)
+    End Function
 
     Function Sql(ByVal text As String, ParamArray args() As Object) As DataTable
         Using c As New SqlConnection(KSDLConn.ConnectionString), cmd As New SqlCommand(text, c)
