@@ -139,13 +139,13 @@ Friend Class KS_Login
                 Me.Invoke(New UDPThread(AddressOf UDPData))
                 ReceiveBytes = Nothing
             End If
-        Loop
+        Loop Until ClientSock.Client Is Nothing
     End Sub
 
     Private Sub KS_Login_FormClosed(ByVal sender As System.Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
         On Error Resume Next
         ClientSock.Close()
-        ListenThread.Abort()
+        ListenThread.Join(1000)
         DA_KS.Dispose()
         Me.Dispose()
     End Sub

@@ -86,10 +86,6 @@ Friend Module Ui
 
     ''' <summary>Closes the program's windows and starts it again: KS_Login connected to the hosts.</summary>
     Sub CloseProgram()
-        ' The closed KS_Login stops its UDP thread with Abort while the socket's Close still wakes
-        ' it, a race in which Mono can abort the process; the thread is stopped alone first.
-        Dim listener As Thread = Run(Function() If(Application.OpenForms.OfType(Of KS_Login).Select(Function(f) CType(GetType(KS_Login).GetField("ListenThread", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(f), Thread)).FirstOrDefault(), Nothing))
-        If listener IsNot Nothing Then listener.Abort() : listener.Join(5000)
         Run(Sub()
                 For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
                     If f.Visible AndAlso f.GetType().Name <> "KS_View" Then f.Close()

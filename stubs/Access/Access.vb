@@ -49,7 +49,8 @@ Namespace Microsoft.Office.Interop.Access.Dao
         Friend Shared Function Open(ByVal Name As String) As Database
             If Not File.Exists(Name) Then Throw New FileNotFoundException("Microsoft Access 找不到数据库 " & Name, Name)
             Dim db As New Database
-            db.Conn = New SqliteConnection("Data Source=" & Name & ";FailIfMissing=True")
+            ' Access takes Windows paths; SQLite opens the file by its path on this machine.
+            db.Conn = New SqliteConnection("Data Source=" & Name.Replace("\", Path.DirectorySeparatorChar) & ";FailIfMissing=True")
             db.Conn.Open()
             Try
                 ' An SQLite file answers this; any other file throws "file is not a database".
