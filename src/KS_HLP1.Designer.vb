@@ -59,7 +59,7 @@ Partial Class KS_HLP1
         '
         'Btn_start
         '
-        Me.Btn_start.SetBounds(190, 222, 120, 30)
+        Me.Btn_start.SetBounds(190, 220, 120, 28)
         Me.Btn_start.Name = "Btn_start"
         Me.Btn_start.Text = "开始考试(&S)"
         '
@@ -67,7 +67,7 @@ Partial Class KS_HLP1
         '
         Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 12.0!)
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
-        Me.ClientSize = New System.Drawing.Size(500, 266)
+        Me.ClientSize = New System.Drawing.Size(500, 290)
         Me.ControlBox = False
         Me.Controls.AddRange(New System.Windows.Forms.Control() {Me.Lb_title, Me.Lb_note, Me.Lb_xm, Me.Lb_mode, Me.Lb_time, Me.Lb_path, Me.Btn_start})
         Me.FormBorderStyle = System.Windows.Forms.FormBorderStyle.FixedDialog

@@ -125,6 +125,19 @@ Public Class ExamTests
     End Sub
 
     <Fact>
+    Sub AboutAndTheExamFolderOpen()
+        StartExam("20230102")
+        Post(Sub() Forms.KS_VB.MNU_ABOUT.PerformClick())
+        WaitFor(Function() Application.OpenForms.OfType(Of frmAbout).Any(Function(f) f.Visible))
+        Assert.Equal("版本:V2.0.141030", Run(Function() Application.OpenForms.OfType(Of frmAbout).First().Lb_ver.Text))
+        Run(Sub() Application.OpenForms.OfType(Of frmAbout).First().Btn_ok.PerformClick())
+        WaitFor(Function() Not Application.OpenForms.OfType(Of frmAbout).Any(Function(f) f.Visible))
+        ' The exam folder opens through the explorer stand-in without an error.
+        Run(Sub() Handler(Forms.KS_VB, "Label1_DoubleClick", Nothing, EventArgs.Empty))
+        Assert.Empty(Messages())
+    End Sub
+
+    <Fact>
     Sub BarHidesTheWindowAndHandInWaitsForOTime()
         Dim his As Object = StartExam("20230101")
         Run(Sub() Forms.frmKSMsg.btn_show.PerformClick())
