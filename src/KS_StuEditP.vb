@@ -101,7 +101,6 @@ Public Class KS_StuEditP
             Else
                 Str1 = StuXH & " 学号已经存在，无需进行注册！"
             End If
-            ' On success the connection is already closed, and closing it again does nothing.
             KSDLConn.Close()
         End If
 line1:

@@ -241,8 +241,8 @@ Class TdsSession
         Try
             Using cmd As New NpgsqlCommand(sql, Pg)
                 For Each par As Param In pars
-                    Dim np As New NpgsqlParameter(par.Name.TrimStart("@"c), If(TypeOf par.Value Is String OrElse IsDBNull(par.Value), CObj(DBNull.Value), par.Value))
-                    If TypeOf par.Value Is String OrElse IsDBNull(par.Value) Then np.NpgsqlDbType = NpgsqlDbType.Unknown : np.Value = par.Value
+                    Dim np As New NpgsqlParameter(par.Name.TrimStart("@"c), par.Value)
+                    If TypeOf par.Value Is String OrElse IsDBNull(par.Value) Then np.NpgsqlDbType = NpgsqlDbType.Unknown
                     cmd.Parameters.Add(np)
                 Next
                 Dim affected As Long
