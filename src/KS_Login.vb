@@ -617,6 +617,7 @@ CDE:
 
     Private Sub CmdQuit_Click_1(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles CmdQuit.Click
         Application.Exit()
+        End
     End Sub
 
     Private Sub Timer1_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Timer1.Tick

@@ -251,7 +251,12 @@ Partial Class KS_VB
     End Sub
 
     Private Sub DjksHlp_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles DjksHlp.Click
-        Process.Start(Application.StartupPath & "\ACCESSKS.chm")
+        Try
+            Process.Start(Application.StartupPath & "\ACCESSKS.chm")
+        Catch ex As ComponentModel.Win32Exception
+            'Mono 6.8 does not hand a document to xdg-open by itself, so the file goes to it here.
+            Process.Start("xdg-open", """" & IO.Path.Combine(Application.StartupPath, "ACCESSKS.chm") & """")
+        End Try
 
     End Sub
 End Class

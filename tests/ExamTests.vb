@@ -125,13 +125,20 @@ Public Class ExamTests
     End Sub
 
     <Fact>
-    Sub AboutAndTheExamFolderOpen()
+    Sub AboutHelpAndTheExamFolderOpen()
         StartExam("20230102")
         Post(Sub() Forms.KS_VB.MNU_ABOUT.PerformClick())
         WaitFor(Function() Application.OpenForms.OfType(Of frmAbout).Any(Function(f) f.Visible))
         Assert.Equal("版本:V2.0.141030", Run(Function() Application.OpenForms.OfType(Of frmAbout).First().Lb_ver.Text))
         Run(Sub() Application.OpenForms.OfType(Of frmAbout).First().Btn_ok.PerformClick())
         WaitFor(Function() Not Application.OpenForms.OfType(Of frmAbout).Any(Function(f) f.Visible))
+        ' The help file opens in the CHM viewer that xdg-open picks.
+        Run(Sub() Forms.KS_VB.DjksHlp.PerformClick())
+        Dim viewer As Func(Of Process) = Function() Process.GetProcessesByName("xchm").FirstOrDefault()
+        Dim until As Date = Now.AddSeconds(20)
+        Do While viewer() Is Nothing AndAlso Now < until : Threading.Thread.Sleep(200) : Loop
+        Assert.NotNull(viewer())
+        viewer().Kill()
         ' The exam folder opens through the explorer stand-in without an error.
         Run(Sub() Handler(Forms.KS_VB, "Label1_DoubleClick", Nothing, EventArgs.Empty))
         Assert.Empty(Messages())

@@ -39,6 +39,14 @@ Public Class LoginTests
     End Sub
 
     <Fact>
+    Sub QuitEndsTheProgram()
+        CloseProgram()
+        Dim output As String = RunChild(30, "quit")
+        Assert.Contains("QUIT", output)
+        Assert.DoesNotContain("TIMEOUT", output)
+    End Sub
+
+    <Fact>
     Sub LookUpFindsListStudentTableUnknownAndRecord()
         StartProgram()
         Sql("DELETE FROM examHisM WHERE xh IN ('20230101','20230199','20230104')")
