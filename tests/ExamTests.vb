@@ -6,7 +6,7 @@ Imports AKsxt
 Public Class ExamTests
 
     ''' <summary>Logs in and starts the exam from KS_HLP1; the timer is stopped so the test drives it.</summary>
-    Private Shared Function StartExam(ByVal xh As String) As Object
+    Friend Shared Function StartExam(ByVal xh As String) As Object
         LoginTests.LogIn(xh)
         Assert.Equal("考试时间：90 分钟", Run(Function() Forms.KS_HLP1.Lb_time.Text))
         Run(Sub() Forms.KS_HLP1.Btn_start.PerformClick())
@@ -135,9 +135,7 @@ Public Class ExamTests
         ' The help file opens in the CHM viewer that xdg-open picks.
         Run(Sub() Forms.KS_VB.DjksHlp.PerformClick())
         Dim viewer As Func(Of Process) = Function() Process.GetProcessesByName("xchm").FirstOrDefault()
-        Dim until As Date = Now.AddSeconds(20)
-        Do While viewer() Is Nothing AndAlso Now < until : Threading.Thread.Sleep(200) : Loop
-        Assert.NotNull(viewer())
+        WaitFor(Function() viewer() IsNot Nothing)
         viewer().Kill()
         ' The exam folder opens through the explorer stand-in without an error.
         Run(Sub() Handler(Forms.KS_VB, "Label1_DoubleClick", Nothing, EventArgs.Empty))

@@ -5,17 +5,14 @@ Imports AKsxt
 <Collection("program")>
 Public Class GradeTests
 
-    ''' <summary>Logs in, starts the exam, lets the test answer, hands in on time and waits for KS_View.</summary>
+    ''' <summary>Starts the exam, lets the test answer, hands in on time and waits for KS_View.</summary>
     Private Shared Function HandIn(ByVal xh As String, ByVal answer As Action) As Object
-        LoginTests.LogIn(xh)
-        Run(Sub() Forms.KS_HLP1.Btn_start.PerformClick())
-        WaitFor(Function() Forms.KS_VB.Visible)
-        Run(Sub() Forms.KS_VB.Timer1.Enabled = False)
+        Dim his As Object = ExamTests.StartExam(xh)
         answer()
         KS_YTime = KS_OTime + 1
         Post(Sub() Forms.KS_VB.MNU_Over.PerformClick())
         WaitFor(Function() Forms.KS_View.Visible)
-        Return Scalar("Select HisID from examHisM where xh=@p0", xh)
+        Return his
     End Function
 
     <Fact>

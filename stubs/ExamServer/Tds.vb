@@ -255,16 +255,16 @@ Class TdsSession
                     Else
                         Do
                             If rd.FieldCount > 0 Then
-                                Dim types(rd.FieldCount - 1) As Type, count As Long = 0
+                                Dim infos(rd.FieldCount - 1)() As Byte, count As Long = 0
                                 W.Write(CByte(&H81)) : W.Write(CUShort(rd.FieldCount))
                                 For i As Integer = 0 To rd.FieldCount - 1
-                                    types(i) = rd.GetFieldType(i)
-                                    W.Write(0UI) : W.Write(CUShort(9)) : W.Write(TypeInfo(types(i))) : BVarChar(rd.GetName(i))
+                                    infos(i) = TypeInfo(rd.GetFieldType(i))
+                                    W.Write(0UI) : W.Write(CUShort(9)) : W.Write(infos(i)) : BVarChar(rd.GetName(i))
                                 Next
                                 While rd.Read()
                                     W.Write(CByte(&HD1))
                                     For i As Integer = 0 To rd.FieldCount - 1
-                                        WriteValue(types(i), rd.GetValue(i))
+                                        WriteValue(infos(i), rd.GetValue(i))
                                     Next
                                     count += 1
                                 End While
@@ -305,8 +305,7 @@ Class TdsSession
     End Function
 
     ' Fixed-length N types carry a length byte (0 for NULL); the others go as PLP, one chunk.
-    Sub WriteValue(ByVal t As Type, ByVal v As Object)
-        Dim info() As Byte = TypeInfo(t)
+    Sub WriteValue(ByVal info() As Byte, ByVal v As Object)
         If info(0) <> &HA5 AndAlso info(0) <> &HE7 Then
             If IsDBNull(v) Then W.Write(CByte(0)) : Return
             W.Write(info(1))
