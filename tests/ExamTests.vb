@@ -157,7 +157,7 @@ Public Class ExamTests
 
         KS_YTime = KS_OTime + 1
         Post(Sub() Forms.frmKSMsg.Btn_over.PerformClick())
-        WaitFor(Function() Forms.KS_View.Visible)
+        WaitHandedIn()
         Assert.Contains(Messages(), Function(m) m.StartsWith("交卷后考试结束"))
         Run(Sub() Forms.KS_View.Hide())
     End Sub

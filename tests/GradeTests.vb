@@ -11,7 +11,7 @@ Public Class GradeTests
         answer()
         KS_YTime = KS_OTime + 1
         Post(Sub() Forms.KS_VB.MNU_Over.PerformClick())
-        WaitFor(Function() Forms.KS_View.Visible)
+        WaitHandedIn()
         Return his
     End Function
 

@@ -68,6 +68,14 @@ Friend Module Ui
                     "; info: " & Run(Function() Forms.KS_Login.Lb_info.Text) & "; db: " & KSDLConn.State.ToString & "; enabled: " & Run(Function() Forms.KS_Login.Enabled & "/" & Forms.KS_Login.CmdOK.Enabled & "/" & Forms.KS_Login.Panel2.Enabled))
     End Sub
 
+    ''' <summary>
+    ''' Waits until a posted hand-in has shown KS_View and closed KS_VB. Mono runs queued calls
+    ''' while it maps a window, so KS_View is seen visible before its Show returns.
+    ''' </summary>
+    Sub WaitHandedIn()
+        WaitFor(Function() Forms.KS_View.Visible AndAlso Not Application.OpenForms.OfType(Of KS_VB).Any())
+    End Sub
+
     Private Sub AddMessage(ByVal s As String)
         SyncLock Boxes : Boxes.Add(s) : End SyncLock
     End Sub
