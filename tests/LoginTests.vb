@@ -31,7 +31,7 @@ Public Class LoginTests
         CloseProgram()
         Try
             Dim output As String = RunChild()
-            Assert.Contains("已过考试时间", output)
+            Assert.Contains("MSG Access 数据库应用期末考试 已过考试时间", output)
             Assert.DoesNotContain("TIMEOUT", output)
         Finally
             Sql("Update exampc set EDate=localtimestamp + interval '30 days' where pcID=1")

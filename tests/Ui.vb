@@ -5,7 +5,8 @@ Imports AKsxt
 
 ''' <summary>
 ''' Runs the program's forms on one thread with a message loop, as the program does. A timer on
-''' that thread answers each MessageBox (with Answer, else its first button) and keeps its text.
+''' that thread answers each MessageBox (with Answer, else its first button) and keeps its text,
+''' marked "(other thread)" when another thread showed the box.
 ''' </summary>
 Friend Module Ui
     Private Pump As Control
@@ -17,7 +18,7 @@ Friend Module Ui
         AddHandler tm.Tick, Sub()
                                 For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
                                     If f.GetType().Name <> "MessageBoxForm" Then Continue For
-                                    seen(f.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(f))
+                                    seen(If(f.InvokeRequired, "(other thread) ", "") & f.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(f))
                                     Dim buttons = f.Controls.OfType(Of Button)()
                                     Dim b As Button = If(buttons.FirstOrDefault(Function(x) x.Text = Answer), buttons.First())
                                     b.PerformClick()
@@ -111,6 +112,7 @@ Friend Module Ui
         Run(Sub()
                 DS_TK = New DataSet
                 Answer = "Yes"
+                Dim handle As IntPtr = Forms.KS_Login.Handle    ' as OnCreateMainForm does
                 Forms.KS_Login.Show()
             End Sub)
         ClearMessages()

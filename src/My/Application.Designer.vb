@@ -18,6 +18,10 @@ Namespace My
         <Global.System.Diagnostics.DebuggerStepThroughAttribute()> _
         Protected Overrides Sub OnCreateMainForm()
             Me.MainForm = Global.AKsxt.KS_Login
+            ' Mono ties a form to its thread only when the handle that Show makes is done, after Load,
+            ' so a UDP reply that came during Load ran on the listening thread. Made here first, the
+            ' handle has its thread, and Invoke hands every reply to it.
+            Dim handle As IntPtr = Me.MainForm.Handle
         End Sub
     End Class
 End Namespace
