@@ -112,7 +112,7 @@ Friend Module Ui
         Run(Sub()
                 DS_TK = New DataSet
                 Answer = "Yes"
-                Dim handle As IntPtr = Forms.KS_Login.Handle    ' as OnCreateMainForm does
+                Handler(Global.AKsxt.My.MyProject.Application, "OnCreateMainForm")
                 Forms.KS_Login.Show()
             End Sub)
         ClearMessages()
