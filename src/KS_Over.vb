@@ -3,7 +3,8 @@ Imports Microsoft.Office.Interop.Access.Dao
 ''' <summary>
 ''' Grades the paper held in DS_TK after hand-in, writes the result to examHisM (STATE 8) and
 ''' shows KS_View. Choice, fill-in and true/false rows get PF √ or ×; operation questions run
-''' each line of op_answ on the student's file through DAO, a line passing when it returns a row.
+''' each line of op_answ on the student's file through DAO, a line passing when it returns a row;
+''' their mark is op_fen x passed / lines, to one decimal.
 ''' </summary>
 Friend Class KS_Over
     Dim KSCmd As SqlCommand
@@ -79,6 +80,6 @@ Friend Class KS_Over
             FX(T) &= (k + 1) & ". " & Lines(k) & "  " & IIf(Pass, "√", "×") & vbCrLf
         Next
         DB.Close()
-        If Lines.Length > 0 Then Score(T) = DR("op_fen") * Passed / Lines.Length
+        If Lines.Length > 0 Then Score(T) = Math.Round(DR("op_fen") * Passed / Lines.Length, 1)
     End Sub
 End Class

@@ -51,24 +51,32 @@ Public Class GradeTests
         Run(Sub() Forms.KS_View.Hide())
     End Sub
 
+    Private Shared Sub Sqlite(ByVal file As String, ByVal sql As String)
+        Using p As Process = Process.Start(New ProcessStartInfo("sqlite3", """" & file.Replace("\", "/") & """ """ & sql & """") With {.UseShellExecute = False})
+            p.WaitForExit()
+        End Using
+    End Sub
+
     <Fact>
     Sub OperationFilesAreGradedThroughDao()
         Dim his As Object = HandIn("20230102",
             Sub()
-                Using p As Process = Process.Start(New ProcessStartInfo("sqlite3", """" & KS_opFN(0).Replace("\", "/") & """ ""ALTER TABLE 学生 ADD 电话 TEXT; UPDATE 学生 SET 姓名='王小明' WHERE 学号='S03'""") With {.UseShellExecute = False})
-                    p.WaitForExit()
-                End Using
+                Sqlite(KS_opFN(0), "ALTER TABLE 学生 ADD 电话 TEXT; UPDATE 学生 SET 姓名='王小明' WHERE 学号='S03'")
                 File.Delete(KS_opFN(1))
+                ' Two of ks3's three lines pass: 25 x 2 / 3 is marked 16.7.
+                Sqlite(KS_opFN(2), "CREATE TABLE 课程(课程号 TEXT, 课程名 TEXT); INSERT INTO 课程 VALUES ('C01', '数据库')")
             End Sub)
-        Assert.Equal({20.0F, 0.0F, 0.0F}, {Score(4), Score(5), Score(6)})
+        Assert.Equal({20.0F, 0.0F, 16.7F}, {Score(4), Score(5), Score(6)})
         Assert.Contains("  √", FX(4))
         Assert.DoesNotContain("×", FX(4))
         Assert.Contains("文件不存在", FX(5))
-        Assert.Equal(3, FX(6).Split("×"c).Length - 1)
-        Dim m As DataRow = Sql("Select CJ4, ZCJ, ANS4 from examHisM where HisID=@p0", his).Rows(0)
+        Assert.Equal(1, FX(6).Split("×"c).Length - 1)
+        Dim m As DataRow = Sql("Select CJ4, CJ6, ZCJ, ZZCJ, ANS4 from examHisM where HisID=@p0", his).Rows(0)
         Assert.Equal(20.0, m("CJ4"))
-        Assert.True(m("ZCJ") >= 20.0)
+        Assert.Equal({16.7F, 36.7F, 36.7F}, {CSng(m("CJ6")), CSng(m("ZCJ")), CSng(m("ZZCJ"))})
         Assert.Equal(FX(4), m("ANS4"))
+        Assert.Equal(" 总得分：36.7 分", Run(Function() Forms.KS_View.ToolStripStatusLabel2.Text))
+        Assert.Equal(" 综合应用题：16.7 分", Run(Function() Forms.KS_View.ToolStripStatusLabel8.Text))
 
         ' KS_View: the operation list and the 系统评判结果 of a question.
         Run(Sub()
