@@ -10,7 +10,7 @@ RUN=${AKSXT_RUN:-/tmp/aksxt-run}
 PGPORT=5433
 PGBIN=$(ls -d /usr/lib/postgresql/*/bin | sort -V | tail -1)
 OUT=$ROOT/src/bin/Debug/net48
-export MONO_IOMAP=all
+export MONO_IOMAP=all FONTCONFIG_FILE=$ROOT/fonts.conf  # fonts.conf: 宋体 and SimSun as WenQuanYi Zen Hei
 
 build() {
   for p in stubs/Regsvr32 stubs/explorer stubs/cliset stubs/ExamServer src tests; do

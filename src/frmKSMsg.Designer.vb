@@ -100,7 +100,7 @@ Partial Class frmKSMsg
         Me.Controls.Add(Me.Lb_time)
         Me.Controls.Add(Me.Lb_xh)
         Me.Controls.Add(Me.btn_show)
-        Me.FormBorderStyle = System.Windows.Forms.FormBorderStyle.FixedToolWindow
+        Me.FormBorderStyle = System.Windows.Forms.FormBorderStyle.FixedSingle
         Me.Location = New System.Drawing.Point(170, 0)
         Me.MaximizeBox = False
         Me.MaximumSize = New System.Drawing.Size(555, 28)

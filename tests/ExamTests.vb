@@ -22,6 +22,8 @@ Public Class ExamTests
     <Fact>
     Sub NoticeStartsTheExamAndTheTimerCountsDown()
         Dim his As Object = StartExam("20230101")
+        ' The floating bar draws no caption, so its client area holds the countdown's line of text.
+        Assert.True(Run(Function() Forms.frmKSMsg.ClientSize.Height >= Forms.frmKSMsg.Lb_time.Top + Forms.frmKSMsg.Lb_time.Font.Height), Run(Function() Forms.frmKSMsg.ClientSize.ToString))
         Run(Sub() Forms.KS_VB.RadioButton4.Checked = True)
         Assert.Contains("ks1.accdb", Run(Function() Forms.KS_VB.RichTextBox1.Text))
         Run(Sub() Forms.KS_VB.RadioButton1.Checked = True)
