@@ -3,7 +3,8 @@
 Imports System.IO
 Module cliset
     Sub Main()
-        Dim ini As String = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Ksxt.ini")
+        ' AKsxt starts it as "<exe folder>\cliset.exe"; Mono's BaseDirectory cuts that at the last "/".
+        Dim ini As String = Path.Combine(Path.GetDirectoryName(Reflection.Assembly.GetEntryAssembly().Location), "Ksxt.ini")
         Console.WriteLine("cliset stand-in: write " & ini & " with four lines:")
         Console.WriteLine("  1. the exam server's IP address, e.g. 127.0.0.1")
         Console.WriteLine("  2. the exam server's UDP port")
