@@ -48,8 +48,8 @@ CREATE TABLE examHisM (HisID serial PRIMARY KEY, xh varchar(20), pcID int, jsjna
   ZSCORE int DEFAULT 0, TOPIC_M varchar(6), TOPIC_NO1 varchar(10), TOPIC_NO2 varchar(10),
   TOPIC_NO3 varchar(10), TOPIC_NO4 varchar(10), TOPIC_NO5 varchar(10), TOPIC_NO6 varchar(10),
   CTCS int DEFAULT 0, DLCS int DEFAULT 0, PFTime timestamp, LastTime timestamp,
-  CJ1 float8 DEFAULT 0, CJ2 float8 DEFAULT 0, CJ3 float8 DEFAULT 0, CJ4 float8 DEFAULT 0,
-  CJ5 float8 DEFAULT 0, CJ6 float8 DEFAULT 0, ZCJ float8 DEFAULT 0, ZZCJ float8 DEFAULT 0,
+  CJ1 real DEFAULT 0, CJ2 real DEFAULT 0, CJ3 real DEFAULT 0, CJ4 real DEFAULT 0,
+  CJ5 real DEFAULT 0, CJ6 real DEFAULT 0, ZCJ real DEFAULT 0, ZZCJ real DEFAULT 0,
   ANS1 text DEFAULT '', ANS2 text DEFAULT '', ANS3 text DEFAULT '', ANS4 text DEFAULT '',
   ANS5 text DEFAULT '', ANS6 text DEFAULT '');
 CREATE VIEW V_examHisM AS
