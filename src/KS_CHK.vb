@@ -57,19 +57,23 @@ Friend Class KS_CHK
         N = 1 : Call Display_CHK()
     End Sub
     Private Sub ROption1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
-        On Error Resume Next               '添加事件  
+        On Error GoTo SaveErr               '添加事件  
         ' Click is handled rather than CheckedChanged, so the Checked changes made by Display_CHK
         ' do not save an answer.
         Dim clickRdo As RadioButton = sender : Str1 = clickRdo.Tag
         If clickRdo.Checked AndAlso Str1 IsNot Nothing Then
-            ' The cached row is updated too, so returning to this question shows the saved answer.
-            foundRow("chk_au") = Str1
-            ROption2(N).BackColor = Color.Blue
             CHKCmd = New SqlCommand("update examHisC set chk_au=@chk_au where ID=@ID", KSDLConn)
             CHKCmd.Parameters.AddWithValue("@chk_au", Str1)
             CHKCmd.Parameters.AddWithValue("@ID", foundRow("ID"))
             KSDLConn.Open() : CHKCmd.ExecuteNonQuery() : KSDLConn.Close()
+            ' Once saved, the cached row is updated too, so returning to this question shows the answer.
+            foundRow("chk_au") = Str1
+            ROption2(N).BackColor = Color.Blue
         End If
+        Exit Sub
+SaveErr:
+        KSDLConn.Close()
+        MessageBox.Show("第 " & N & " 题的答案没有保存，请重新选择！", "保存答案失败", MessageBoxButtons.OK, MessageBoxIcon.Error)
     End Sub
     Private Sub ROption2_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
         Dim clickRdo As RadioButton = sender '添加事件  

@@ -119,6 +119,7 @@ Friend Class KS_Fill
     Private Sub Fill_Save()
         Dim YES As Boolean = False
         Dim au As Object, au2 As Object, au3 As Object
+        Dim Saved() As Object = foundRow.ItemArray
         Str1 = ""
         CHKCmd = New SqlCommand()
         au = Text_UA1.Text.Trim
@@ -151,10 +152,17 @@ Friend Class KS_Fill
             CHKCmd.CommandText = "update examHisF Set " & Str1 & " where ID=@ID"
             CHKCmd.Parameters.AddWithValue("@ID", foundRow("ID"))
             CHKCmd.Connection = KSDLConn
-            KSDLConn.Open()
-            CHKCmd.ExecuteNonQuery()
-            KSDLConn.Close()
-            ROption1(N).BackColor = System.Drawing.Color.Blue
+            Try
+                KSDLConn.Open()
+                CHKCmd.ExecuteNonQuery()
+                ROption1(N).BackColor = IIf(au.Length > 0, System.Drawing.Color.Blue, Color.Red)
+            Catch ex As Exception
+                ' The cached row goes back to what the database holds, so the answers are sent again.
+                foundRow.ItemArray = Saved
+                MessageBox.Show("第 " & N & " 题的答案没有保存，请重新填写！", "保存答案失败", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Finally
+                KSDLConn.Close()
+            End Try
         End If
     End Sub
         Private Sub Text1_GotFocus(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Text_UA1.GotFocus

@@ -70,22 +70,26 @@ Public Class KS_JUD
     End Sub
 
     Private Sub ROption1_Click(ByVal sender As Object, ByVal e As System.EventArgs)
-        On Error Resume Next
+        On Error GoTo SaveErr
 
         Dim currRadio As RadioButton = sender
         Str1 = currRadio.Tag
         If currRadio.Checked AndAlso Not (Str1 Is Nothing) Then
-            ' The cached row is updated as well as the database so that revisiting this question
-            ' shows the saved choice.
-            foundRow("jud_au") = Str1
-            ROption2(N).BackColor = Color.Blue
             CHKCmd = New System.Data.SqlClient.SqlCommand("update examHisJ set jud_au=@jud_au where ID=@ID", KSDLConn)
             CHKCmd.Parameters.AddWithValue("@jud_au", Str1)
             CHKCmd.Parameters.AddWithValue("@ID", foundRow("ID"))
             KSDLConn.Open()
             CHKCmd.ExecuteNonQuery()
             KSDLConn.Close()
+            ' Once the database holds the choice the cached row is updated as well, so that
+            ' revisiting this question shows it.
+            foundRow("jud_au") = Str1
+            ROption2(N).BackColor = Color.Blue
         End If
+        Exit Sub
+SaveErr:
+        KSDLConn.Close()
+        MessageBox.Show("第 " & N & " 题的答案没有保存，请重新选择！", "保存答案失败", MessageBoxButtons.OK, MessageBoxIcon.Error)
     End Sub
 
     Private Sub ROption2_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs)

@@ -82,6 +82,7 @@ Friend Class KS_Login
             MessageBox.Show("没有设置服务器，请设置服务器参数！", "不能联接服务器", MessageBoxButtons.OK, MessageBoxIcon.Error)
             System.Diagnostics.Process.Start(Application.StartupPath & "\cliset.exe")
             Application.Exit()
+            End
         End If
 
         Dim aclDir As New System.Security.AccessControl.DirectorySecurity
@@ -112,6 +113,7 @@ Friend Class KS_Login
                 JQ_IP = tempIPAdd.ToString
                 Dim LocalPoint As New IPEndPoint(IPAddress.Parse(JQ_IP), LocalPort)
                 ServerPoint = New IPEndPoint(IPAddress.Parse(ServerIP), ServerPort)
+                ClientSock.Close()
                 ClientSock = New UdpClient(LocalPort, System.Net.Sockets.AddressFamily.InterNetwork)
                 ClientSock.Connect(ServerIP, ServerPort)
                 UDPSend("CONA")
@@ -166,6 +168,7 @@ Friend Class KS_Login
                 Catch ex As Exception
                     MessageBox.Show("连接数据库失败，请管理员检查服务器设置！", "提示", MessageBoxButtons.OK, MessageBoxIcon.Error)
                     Application.Exit()
+                    End
                 End Try
                 Server_OK()
 
@@ -300,7 +303,7 @@ BadLogin:
             If KS_CS = "0" AndAlso myRd("CS") = "1" Then     '!!! 模式变更后，取消存在考试记录，重新抽取考题。 
 DelKSF:
                 myRd.Close()
-                KSCmd = New SqlCommand("DELETE From examHisC WHERE HisID=@HisID;DELETE From examHisF WHERE HisID=@HisID;DELETE From examHisP WHERE HisID=@HisID;DELETE From examHisM Where HisID=@HisID", KSDLConn)
+                KSCmd = New SqlCommand("DELETE From examHisC WHERE HisID=@HisID;DELETE From examHisF WHERE HisID=@HisID;DELETE From examHisJ WHERE HisID=@HisID;DELETE From examHisP WHERE HisID=@HisID;DELETE From examHisM Where HisID=@HisID", KSDLConn)
                 KSCmd.Parameters.AddWithValue("@HisID", HisID)
                 KSCmd.ExecuteNonQuery() : HisID = "0"
             Else
@@ -542,6 +545,7 @@ NoDB:
 CDE:
         MessageBox.Show(Str1, "提示", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Application.Exit()
+        End
     End Sub
 
     Private Sub TakeFile()

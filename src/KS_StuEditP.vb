@@ -82,26 +82,33 @@ Public Class KS_StuEditP
             GoTo line1
         End If
         If MessageBox.Show("是否注册考生信息？" & vbCrLf & vbCrLf & "学号：" & StuXH & vbCrLf & "姓名：" & XM & vbCrLf & "年级：" & CB_grade.Text & vbCrLf & "院系：" & CB_depart.Text & vbCrLf & "班级：" & CB_class.Text, "注册考生信息", MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button1) = Windows.Forms.DialogResult.Yes Then
-            KsCmd = New SqlCommand("Select xh from student Where xh = @xh", KSDLConn)
-            KsCmd.Parameters.AddWithValue("@xh", StuXH)
-            KSDLConn.Open()
-            ' ExecuteScalar gives Nothing when no student has this ID, so only then the row is
-            ' inserted.
-            If KsCmd.ExecuteScalar Is Nothing Then
-                KsCmd = New SqlCommand("INSERT INTO student (xh,xm,class_ID) VALUES(@xh,@xm,@class_ID)", KSDLConn)
+            Try
+                KsCmd = New SqlCommand("Select xh from student Where xh = @xh", KSDLConn)
                 KsCmd.Parameters.AddWithValue("@xh", StuXH)
-                KsCmd.Parameters.AddWithValue("@xm", XM)
-                ' Appending "" turns a missing selection into an empty string.
-                KsCmd.Parameters.AddWithValue("@class_ID", Me.CB_class.SelectedValue & "")
-                KsCmd.ExecuteNonQuery()
-                Str1 = StuXH & "考生信息注册成功！"
+                KSDLConn.Open()
+                ' ExecuteScalar gives Nothing when no student has this ID, so only then the row is
+                ' inserted.
+                If KsCmd.ExecuteScalar Is Nothing Then
+                    KsCmd = New SqlCommand("INSERT INTO student (xh,xm,class_ID) VALUES(@xh,@xm,@class_ID)", KSDLConn)
+                    KsCmd.Parameters.AddWithValue("@xh", StuXH)
+                    KsCmd.Parameters.AddWithValue("@xm", XM)
+                    ' Appending "" turns a missing selection into an empty string.
+                    KsCmd.Parameters.AddWithValue("@class_ID", Me.CB_class.SelectedValue & "")
+                    KsCmd.ExecuteNonQuery()
+                    Str1 = StuXH & "考生信息注册成功！"
+                    KSDLConn.Close()
+                    KS_Login.Text_XH.Text = StuXH
+                    MessageBox.Show(Str1) : Me.Close() : Exit Sub
+                Else
+                    Str1 = StuXH & " 学号已经存在，无需进行注册！"
+                End If
+            Catch ex As Exception
+                Str1 = "考生信息注册失败！" & ex.Message
+            Finally
                 KSDLConn.Close()
-                KS_Login.Text_XH.Text = StuXH
-                MessageBox.Show(Str1) : Me.Close() : Exit Sub
-            Else
-                Str1 = StuXH & " 学号已经存在，无需进行注册！"
-            End If
-            KSDLConn.Close()
+            End Try
+        Else
+            Exit Sub
         End If
 line1:
         MessageBox.Show(Str1)

@@ -40,8 +40,10 @@ Partial Class KS_VB
     End Sub
 
     Public Sub KS_VB_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
-        If KS_STATE <> "6" Then
-            e.Cancel = False
+        ' The window stays open until handed in (6); Mono grades (8) inside KSOver's KS_Over.Show,
+        ' before its Me.Close.
+        If KS_STATE <> "6" AndAlso KS_STATE <> "8" Then
+            e.Cancel = True
             Exit Sub
         End If
     End Sub
@@ -114,16 +116,19 @@ Partial Class KS_VB
                         ' FT(m) starts at the default Date, so the first check uploads any
                         ' existing file; later checks upload only if the file was written again.
                         If FT0 > FT(m) Then
-                            FT(m) = FT0
                             ' The file is copied to FD and the copy is compressed, not the working
                             ' file.
+                            Err.Clear()
                             System.IO.File.Copy(KS_opFN(m), FD, True)
                             DByte = zipB(FD)
                             KSCmd = New SqlClient.SqlCommand("update examHisP SET op_ufile = @FileData WHERE ID=@ID", KSDLConn)
                             Prm = New SqlClient.SqlParameter("@FileData", SqlDbType.VarBinary, DByte.Length, ParameterDirection.Input, False, 0, 0, "", DataRowVersion.Current, DByte)
                             KSCmd.Parameters.Add(Prm)
                             KSCmd.Parameters.AddWithValue("@ID", KS_opID(m))
-                            KSCmd.ExecuteNonQuery()
+                            ' Only a file that was copied and packed goes up, and FT(m) moves on only
+                            ' when it went up, so a failed upload is tried again at the next check.
+                            If Err.Number = 0 Then KSCmd.ExecuteNonQuery()
+                            If Err.Number = 0 Then FT(m) = FT0
                         End If
                     End If
                 Next

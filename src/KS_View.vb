@@ -47,7 +47,7 @@ Public Class KS_View
         Select Case TMType
             Case "C"
                 foundRow = DS_TK.Tables("chk").Rows(N)
-                RichTextBox1.Rtf = unZip(foundRow("chk_tmz")) : Lb_BA.Text = foundRow("chk_answ") : Lb_UA.Text = foundRow("chk_au")
+                RichTextBox1.Rtf = unZip(foundRow("chk_tmz")) : Lb_BA.Text = foundRow("chk_answ") : Lb_UA.Text = foundRow("chk_au") & ""
                 RichTextBox2.Rtf = unZip(foundRow("chk_pxz")) : RichTextBox2.SelectionStart = 0
             Case "F"
                 foundRow = DS_TK.Tables("fill").Rows(N)
@@ -60,7 +60,7 @@ Public Class KS_View
                 foundRow = DS_TK.Tables("jud").Rows(N)
                 RichTextBox1.Rtf = unZip(foundRow("jud_tmz")) : Lb_BA.Text = IIf(foundRow("jud_answ") = "1", "√", "×")
                 ' An empty answer shows blank rather than ×.
-                Str1 = foundRow("jud_au") : If Str1.Length > 0 Then Lb_UA.Text = IIf(foundRow("jud_au") = "1", "√", "×") Else Lb_UA.Text = ""
+                Str1 = foundRow("jud_au") & "" : If Str1.Length > 0 Then Lb_UA.Text = IIf(foundRow("jud_au") = "1", "√", "×") Else Lb_UA.Text = ""
                 RichTextBox2.Rtf = unZip(foundRow("jud_pxz")) : RichTextBox2.SelectionStart = 0
             Case "P"
                 ' Row N of the operation list stands for section N + 4, so row 0 is 基本操作题 and row

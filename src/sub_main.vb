@@ -110,7 +110,7 @@ Module Sub_main
         Ds1.Close()
         Ds1.Dispose()
         ms1.Position = 0
-        ReDim buf1(CInt(ms1.Length))
+        ReDim buf1(CInt(ms1.Length) - 1)
         ms1.Read(buf1, 0, buf1.Length)
         ms1.Close()
         ms1.Dispose()
@@ -123,8 +123,11 @@ Module Sub_main
         ms1.Position = 0
         Dim Ds1 As New IO.Compression.GZipStream(ms1, IO.Compression.CompressionMode.Decompress, True)
         Dim buf1(10240000) As Byte
-        Dim Llen As Integer = Ds1.Read(buf1, 0, buf1.Length)
-        Dim Str1 As String = System.Text.Encoding.ASCII.GetString(buf1, 0, Llen)
+        Dim Llen As Integer = 0, Rlen As Integer
+        Do
+            Rlen = Ds1.Read(buf1, Llen, buf1.Length - Llen) : Llen += Rlen
+        Loop While Rlen > 0
+        Dim Str1 As String = System.Text.Encoding.Default.GetString(buf1, 0, Llen)
         Ds1.Close()
         Ds1.Dispose()
         ms1.Close()
@@ -138,8 +141,11 @@ Module Sub_main
         ms1.Position = 0
         Dim Ds1 As New IO.Compression.GZipStream(ms1, IO.Compression.CompressionMode.Decompress, True)
         Dim buf1(10240000) As Byte
-        Dim Llen As Integer = Ds1.Read(buf1, 0, buf1.Length)
-        ReDim unZipB(Llen)
+        Dim Llen As Integer = 0, Rlen As Integer
+        Do
+            Rlen = Ds1.Read(buf1, Llen, buf1.Length - Llen) : Llen += Rlen
+        Loop While Rlen > 0
+        ReDim unZipB(Llen - 1)
         Ds1.Close()
         Ds1.Dispose()
         ms1.Close()
@@ -155,7 +161,7 @@ Module Sub_main
         Ds1.Close()
         Ds1.Dispose()
         ms1.Position = 0
-        ReDim buf1(CInt(ms1.Length))
+        ReDim buf1(CInt(ms1.Length) - 1)
         ms1.Read(buf1, 0, buf1.Length)
         ms1.Close()
         ms1.Dispose()
@@ -189,7 +195,7 @@ Module Sub_main
         MyF.hwnd = Mehwnd
         MyF.wFunc = 3 '删除文件
         MyF.fFlags = 532 + 512
-        MyF.pFrom = PF
+        MyF.pFrom = PF & Chr(0) & Chr(0)
         Return IIf(SHFileOperation(MyF) = 0, True, False)
     End Function
 

@@ -28,6 +28,10 @@ Public Class ExamTests
         Assert.Contains("ks1.accdb", Run(Function() Forms.KS_VB.RichTextBox1.Text))
         Run(Sub() Forms.KS_VB.RadioButton1.Checked = True)
         Assert.Contains("选择题", Run(Function() Forms.KS_VB.RichTextBox1.Text))
+        Assert.Equal("{\rtf1 选择题}", unZip(zip("{\rtf1 选择题}")))
+        ' The exam window stays open until the paper is handed in.
+        Run(Sub() Forms.KS_VB.Close())
+        Assert.True(Run(Function() Forms.KS_VB.Visible))
 
         ' Every 10 s the elapsed time is saved; every 30 s DeTime is read again and changed files go up.
         KS_YTime = 9 : Tick()
@@ -38,7 +42,7 @@ Public Class ExamTests
         Assert.Equal((90 + 10) * 60 - 30, KS_Time)
         Dim ks1 As String = Path.Combine(KS_Path, "ks1.accdb")
         Dim up As Byte() = Scalar("Select op_ufile from examHisP where HisID=@p0 and op_fname='ks1.accdb'", his)
-        Assert.Equal(File.ReadAllBytes(ks1), unZipB(up).Take(CInt(New FileInfo(ks1).Length)).ToArray())
+        Assert.Equal(File.ReadAllBytes(ks1), unZipB(up))
         Assert.Equal(0L, Scalar("Select count(*) from examHisP where HisID=@p0 and op_ufile is null", his))
 
         ' Unchanged files are not sent again; a file written again is.
@@ -46,7 +50,11 @@ Public Class ExamTests
         KS_YTime = 59 : Tick()
         Assert.Equal(3L, Scalar("Select count(*) from examHisP where HisID=@p0 and op_ufile is null", his))
         File.SetLastWriteTime(ks1, Now.AddMinutes(1))
+        ' An upload that fails is tried again at the next check.
+        Sql("ALTER TABLE examHisP RENAME TO examHisP_x")
         KS_YTime = 89 : Tick()
+        Sql("ALTER TABLE examHisP_x RENAME TO examHisP")
+        KS_YTime = 119 : Tick()
         Assert.Equal(2L, Scalar("Select count(*) from examHisP where HisID=@p0 and op_ufile is null", his))
     End Sub
 
@@ -74,6 +82,12 @@ Public Class ExamTests
         Run(Sub() Find(Of RadioButton)(Forms.KS_CHK, "ROption1_2").PerformClick())
         Dim chkID As Object = DS_TK.Tables("chk").Rows(0)("ID")
         Assert.Equal("B", Scalar("Select chk_au from examHisC where ID=@p0", chkID))
+        ' An answer the database did not take is said and not kept as saved.
+        Sql("ALTER TABLE examHisC RENAME TO examHisC_x")
+        Run(Sub() Find(Of RadioButton)(Forms.KS_CHK, "ROption1_3").PerformClick())
+        Sql("ALTER TABLE examHisC_x RENAME TO examHisC")
+        Assert.Contains(Messages(), Function(m) m.Contains("答案没有保存"))
+        Assert.Equal("B", DS_TK.Tables("chk").Rows(0)("chk_au"))
         Run(Sub() Forms.KS_CHK.Cmd_Next.PerformClick())
         Assert.False(Run(Function() Find(Of RadioButton)(Forms.KS_CHK, "ROption1_2").Checked))
         Run(Sub() Forms.KS_CHK.Cmd_First.PerformClick())
@@ -86,11 +100,19 @@ Public Class ExamTests
         Dim fillRow As Integer = DS_TK.Tables("fill").Rows.IndexOf(DS_TK.Tables("fill").Select("fill_num >= 2")(0))
         Post(Sub() Forms.KS_VB.MNU_FILL.PerformClick())
         WaitFor(Function() Forms.KS_Fill.Visible)
-        Run(Sub()
-                Find(Of RadioButton)(Forms.KS_Fill, "ROption1_" & fillRow + 1).PerformClick()
-                Forms.KS_Fill.Text_UA1.Text = " 操作 "
-                Forms.KS_Fill.Cmd_Exit.PerformClick()
-            End Sub)
+        Dim answer As Action = Sub()
+                                   Find(Of RadioButton)(Forms.KS_Fill, "ROption1_" & fillRow + 1).PerformClick()
+                                   Forms.KS_Fill.Text_UA1.Text = " 操作 "
+                               End Sub
+        ' A save that fails on moving to another question is said; the answer is typed again.
+        Run(answer)
+        ClearMessages()
+        Sql("ALTER TABLE examHisF RENAME TO examHisF_x")
+        Run(Sub() Find(Of RadioButton)(Forms.KS_Fill, "ROption1_" & (fillRow + 1) Mod 3 + 1).PerformClick())
+        Sql("ALTER TABLE examHisF_x RENAME TO examHisF")
+        Assert.Contains(Messages(), Function(m) m.Contains("答案没有保存"))
+        Run(answer)
+        Run(Sub() Forms.KS_Fill.Cmd_Exit.PerformClick())
         WaitFor(Function() Not Forms.KS_Fill.Visible)
         Dim f As DataRow = Sql("Select fill_au1, fill_au2 from examHisF where ID=@p0", DS_TK.Tables("fill").Rows(fillRow)("ID")).Rows(0)
         Assert.Equal("操作", f("fill_au1"))
@@ -105,6 +127,12 @@ Public Class ExamTests
         ' True/false: √ stored as "1" and shown again.
         Post(Sub() Forms.KS_VB.MNU_JUD.PerformClick())
         WaitFor(Function() Forms.KS_JUD.Visible)
+        ClearMessages()
+        Sql("ALTER TABLE examHisJ RENAME TO examHisJ_x")
+        Run(Sub() Find(Of RadioButton)(Forms.KS_JUD, "ROption1_2").PerformClick())
+        Sql("ALTER TABLE examHisJ_x RENAME TO examHisJ")
+        Assert.Contains(Messages(), Function(m) m.Contains("答案没有保存"))
+        Assert.Equal(Drawing.Color.Red, Run(Function() Find(Of RadioButton)(Forms.KS_JUD, "ROption2_1").BackColor))
         Run(Sub() Find(Of RadioButton)(Forms.KS_JUD, "ROption1_2").PerformClick())
         Assert.Equal("1", Scalar("Select jud_au from examHisJ where ID=@p0", DS_TK.Tables("jud").Rows(0)("ID")))
         Run(Sub()

@@ -46,10 +46,24 @@ Public Class GradeTests
         Assert.Equal(" 总得分：8 分", Run(Function() Forms.KS_View.ToolStripStatusLabel2.Text))
         Assert.Equal(5, Run(Function() Forms.KS_View.ListView1.Items.Count))
         Assert.Equal(Drawing.Color.Red, Run(Function() Forms.KS_View.ListView1.Items(1).ForeColor))
+        ' An unanswered row shows no answer of the student's, whichever row was shown before it.
+        Assert.Equal({CStr(t.Rows(0)("chk_answ")), ""}, {UserAnswer(0), UserAnswer(2)})
         Run(Sub() Forms.KS_View.Btn_fill.PerformClick())
         Assert.Equal(3, Run(Function() Forms.KS_View.ListView1.Items.Count))
+        Run(Sub() Forms.KS_View.Btn_Jud.PerformClick())
+        Assert.Equal({If(DS_TK.Tables("jud").Rows(0)("jud_answ") = "1", "√", "×"), ""}, {UserAnswer(0), UserAnswer(2)})
         Run(Sub() Forms.KS_View.Hide())
     End Sub
+
+    ''' <summary>Clicks row n of KS_View's list; returns the student's answer it shows.</summary>
+    Private Shared Function UserAnswer(ByVal n As Integer) As String
+        Return Run(Function()
+                       Forms.KS_View.ListView1.SelectedIndices.Clear()
+                       Forms.KS_View.ListView1.Items(n).Selected = True
+                       Handler(Forms.KS_View, "ListView1_Click", Nothing, EventArgs.Empty)
+                       Return Forms.KS_View.Lb_UA.Text
+                   End Function)
+    End Function
 
     Private Shared Sub Sqlite(ByVal file As String, ByVal sql As String)
         Using p As Process = Process.Start(New ProcessStartInfo("sqlite3", """" & file.Replace("\", "/") & """ """ & sql & """") With {.UseShellExecute = False})

@@ -7,9 +7,20 @@ Public Class LoginTests
 
     <Fact>
     Sub MainFormOpensWithItsResourcesAndConnects()
-        ' Ksxt.ini pointed at a port where no server answers.
+        ' Without Ksxt.ini the program says so, starts cliset and ends.
         Dim ini As String = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Ksxt.ini")
         Dim lines() As String = File.ReadAllLines(ini)
+        CloseProgram()
+        File.Delete(ini)
+        Try
+            Dim output As String = RunChild()
+            Assert.Contains("MSG 没有设置服务器", output)
+            Assert.DoesNotContain("Exception", output)
+            Assert.DoesNotContain("TIMEOUT", output)
+        Finally
+            File.WriteAllLines(ini, lines)
+        End Try
+        ' Ksxt.ini pointed at a port where no server answers.
         File.WriteAllLines(ini, {lines(0), "6019", lines(2), lines(3)})
         Try
             StartProgram(waitConnected:=False)
@@ -97,7 +108,7 @@ Public Class LoginTests
                 Forms.KS_StuEditP.Text_pass.Text = pass
             End Sub)
         Post(Sub() Forms.KS_StuEditP.Btn_Save.PerformClick())
-        WaitFor(Function() Messages().Contains(said))
+        WaitFor(Function() Messages().Any(Function(m) m.StartsWith(said)))
     End Sub
 
     <Fact>
@@ -110,6 +121,8 @@ Public Class LoginTests
         Save("20239901", "孙八", "wrong", "注册密码不正确！")
         Save("20239901", "", "reg123", "学号和姓名填写不完整，不能进行注册！")
         Save("20230101", "张三", "reg123", "20230101 学号已经存在，无需进行注册！")
+        ' A number longer than the student table takes is refused by the database; the next try goes through.
+        Save("202399010000000000001", "孙八", "reg123", "考生信息注册失败！")
         Save("20239901", "孙八", "reg123", "20239901考生信息注册成功！")
         WaitFor(Function() Not Forms.KS_StuEditP.Visible)
         Dim row As DataRow = Sql("Select xm, class_ID from student where xh='20239901'").Rows(0)
@@ -192,5 +205,12 @@ Public Class LoginTests
         Finally
             Sql("Update exampc set CS='0' where pcID=1")
         End Try
+        ' Back in formal mode the practice record is discarded with all its questions.
+        StartProgram()
+        LookUp("20230102")
+        Assert.Equal("-1", KS_STATE)
+        For Each t As String In {"examHisM", "examHisC", "examHisF", "examHisJ", "examHisP"}
+            Assert.Equal(0L, Scalar("Select count(*) from " & t & " where HisID=@p0", his))
+        Next
     End Sub
 End Class

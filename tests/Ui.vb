@@ -96,6 +96,7 @@ Friend Module Ui
     ''' <summary>Closes the program's windows and starts it again: KS_Login connected to the hosts.</summary>
     Sub CloseProgram()
         Run(Sub()
+                KS_STATE = "6" ' as a hand-in sets it, so that KS_VB may close
                 For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
                     If f.Visible AndAlso f.GetType().Name <> "KS_View" Then f.Close()
                 Next
