@@ -121,8 +121,8 @@ Public Class LoginTests
         Save("20239901", "孙八", "wrong", "注册密码不正确！")
         Save("20239901", "", "reg123", "学号和姓名填写不完整，不能进行注册！")
         Save("20230101", "张三", "reg123", "20230101 学号已经存在，无需进行注册！")
-        ' A number longer than the student table takes is refused by the database; the next try goes through.
-        Save("202399010000000000001", "孙八", "reg123", "考生信息注册失败！")
+        ' A name longer than the student table takes is refused by the database; the next try goes through.
+        Save("20239901", New String("八"c, 21), "reg123", "考生信息注册失败！")
         Save("20239901", "孙八", "reg123", "20239901考生信息注册成功！")
         WaitFor(Function() Not Forms.KS_StuEditP.Visible)
         Dim row As DataRow = Sql("Select xm, class_ID from student where xh='20239901'").Rows(0)
