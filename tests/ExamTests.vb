@@ -28,6 +28,7 @@ Public Class ExamTests
         Assert.Contains("ks1.accdb", Run(Function() Forms.KS_VB.RichTextBox1.Text))
         Run(Sub() Forms.KS_VB.RadioButton1.Checked = True)
         Assert.Contains("选择题", Run(Function() Forms.KS_VB.RichTextBox1.Text))
+        ' Texts packed by zip come back whole, Chinese too.
         Assert.Equal("{\rtf1 选择题}", unZip(zip("{\rtf1 选择题}")))
         ' The exam window stays open until the paper is handed in.
         Run(Sub() Forms.KS_VB.Close())
@@ -51,9 +52,9 @@ Public Class ExamTests
         Assert.Equal(3L, Scalar("Select count(*) from examHisP where HisID=@p0 and op_ufile is null", his))
         File.SetLastWriteTime(ks1, Now.AddMinutes(1))
         ' An upload that fails is tried again at the next check.
-        Sql("ALTER TABLE examHisP RENAME TO examHisP_x")
-        KS_YTime = 89 : Tick()
-        Sql("ALTER TABLE examHisP_x RENAME TO examHisP")
+        WithoutTable("examHisP", Sub()
+                                     KS_YTime = 89 : Tick()
+                                 End Sub)
         KS_YTime = 119 : Tick()
         Assert.Equal(2L, Scalar("Select count(*) from examHisP where HisID=@p0 and op_ufile is null", his))
     End Sub
@@ -83,9 +84,7 @@ Public Class ExamTests
         Dim chkID As Object = DS_TK.Tables("chk").Rows(0)("ID")
         Assert.Equal("B", Scalar("Select chk_au from examHisC where ID=@p0", chkID))
         ' An answer the database did not take is said and not kept as saved.
-        Sql("ALTER TABLE examHisC RENAME TO examHisC_x")
-        Run(Sub() Find(Of RadioButton)(Forms.KS_CHK, "ROption1_3").PerformClick())
-        Sql("ALTER TABLE examHisC_x RENAME TO examHisC")
+        WithoutTable("examHisC", Sub() Run(Sub() Find(Of RadioButton)(Forms.KS_CHK, "ROption1_3").PerformClick()))
         Assert.Contains(Messages(), Function(m) m.Contains("答案没有保存"))
         Assert.Equal("B", DS_TK.Tables("chk").Rows(0)("chk_au"))
         Run(Sub() Forms.KS_CHK.Cmd_Next.PerformClick())
@@ -107,9 +106,7 @@ Public Class ExamTests
         ' A save that fails on moving to another question is said; the answer is typed again.
         Run(answer)
         ClearMessages()
-        Sql("ALTER TABLE examHisF RENAME TO examHisF_x")
-        Run(Sub() Find(Of RadioButton)(Forms.KS_Fill, "ROption1_" & (fillRow + 1) Mod 3 + 1).PerformClick())
-        Sql("ALTER TABLE examHisF_x RENAME TO examHisF")
+        WithoutTable("examHisF", Sub() Run(Sub() Find(Of RadioButton)(Forms.KS_Fill, "ROption1_" & (fillRow + 1) Mod 3 + 1).PerformClick()))
         Assert.Contains(Messages(), Function(m) m.Contains("答案没有保存"))
         Run(answer)
         Run(Sub() Forms.KS_Fill.Cmd_Exit.PerformClick())
@@ -128,9 +125,7 @@ Public Class ExamTests
         Post(Sub() Forms.KS_VB.MNU_JUD.PerformClick())
         WaitFor(Function() Forms.KS_JUD.Visible)
         ClearMessages()
-        Sql("ALTER TABLE examHisJ RENAME TO examHisJ_x")
-        Run(Sub() Find(Of RadioButton)(Forms.KS_JUD, "ROption1_2").PerformClick())
-        Sql("ALTER TABLE examHisJ_x RENAME TO examHisJ")
+        WithoutTable("examHisJ", Sub() Run(Sub() Find(Of RadioButton)(Forms.KS_JUD, "ROption1_2").PerformClick()))
         Assert.Contains(Messages(), Function(m) m.Contains("答案没有保存"))
         Assert.Equal(Drawing.Color.Red, Run(Function() Find(Of RadioButton)(Forms.KS_JUD, "ROption2_1").BackColor))
         Run(Sub() Find(Of RadioButton)(Forms.KS_JUD, "ROption1_2").PerformClick())

@@ -150,6 +150,16 @@ Friend Module Ui
         End Using
     End Function
 
+    ''' <summary>Runs a step while the table is renamed, so that the program's commands on it fail.</summary>
+    Sub WithoutTable(ByVal table As String, ByVal a As Action)
+        Sql("ALTER TABLE " & table & " RENAME TO " & table & "_x")
+        Try
+            a()
+        Finally
+            Sql("ALTER TABLE " & table & "_x RENAME TO " & table)
+        End Try
+    End Sub
+
     Function Scalar(ByVal text As String, ParamArray args() As Object) As Object
         Dim dt As DataTable = Sql(text, args)
         Return If(dt.Rows.Count = 0, Nothing, dt.Rows(0)(0))
