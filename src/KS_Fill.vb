@@ -31,7 +31,7 @@ Friend Class KS_Fill
             ' Blue means the first answer is non-empty and red means it is empty. Buttons are
             ' numbered from 1, while the data rows start at 0.
             ROption.BackColor = IIf(DS_TK.Tables.Item("fill").Rows(i - 1).Item("fill_au1").ToString.Length > 0, System.Drawing.Color.Blue, Color.Red)
-            AddHandler ROption.Click, AddressOf ROption1_CheckedChanged
+            AddHandler ROption.Click, AddressOf ROption1_Click
             GroupBox1.Controls.Add(ROption1(i))
             ROption = Nothing
         Next i
@@ -39,7 +39,7 @@ Friend Class KS_Fill
         N = 1
         Display_Fill()
     End Sub
-    Private Sub ROption1_CheckedChanged(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub ROption1_Click(ByVal sender As Object, ByVal e As EventArgs)
         On Error Resume Next
         Dim obj As RadioButton = CType(sender, RadioButton)
         If obj.Checked Then
@@ -165,11 +165,11 @@ Friend Class KS_Fill
             End Try
         End If
     End Sub
-        Private Sub Text1_GotFocus(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Text_UA1.GotFocus
+        Private Sub Text_UA1_GotFocus(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Text_UA1.GotFocus
             Text_UA1.SelectionLength = 0
         End Sub
 
-    Private Sub Text1_KeyPress(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles Text_UA1.KeyPress
+    Private Sub Text_UA1_KeyPress(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles Text_UA1.KeyPress
         ' Character 39 is the single quote, and it is refused in the first answer box.
         If Asc(e.KeyChar) = 39 Then
             e.Handled = True

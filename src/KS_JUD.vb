@@ -59,7 +59,7 @@ Public Class KS_JUD
                 ' Red means jud_au is still DBNull (unanswered) and blue means answered, matching
                 ' the status bar legend. Row i-1 is used because questions are numbered from 1.
                 .BackColor = IIf(IsDBNull(DS_TK.Tables("jud").Rows(i - 1)("jud_au")), Color.Red, Color.Blue)
-                AddHandler .Click, AddressOf ROption2_CheckedChanged
+                AddHandler .Click, AddressOf ROption2_Click
             End With
             GroupBox1.Controls.Add(ROption2(i))
         Next i
@@ -92,7 +92,7 @@ SaveErr:
         MessageBox.Show("第 " & N & " 题的答案没有保存，请重新选择！", "保存答案失败", MessageBoxButtons.OK, MessageBoxIcon.Error)
     End Sub
 
-    Private Sub ROption2_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub ROption2_Click(ByVal sender As Object, ByVal e As System.EventArgs)
         Dim currRadio As RadioButton = sender
         If currRadio.Checked Then
             ' The tag holds the 1-based question number.

@@ -619,7 +619,7 @@ CDE:
 
     End Sub
 
-    Private Sub CmdQuit_Click_1(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles CmdQuit.Click
+    Private Sub CmdQuit_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles CmdQuit.Click
         Application.Exit()
         End
     End Sub

@@ -10,11 +10,11 @@ Public Class KS_StuEditP
     Dim Str1 As String
     Dim DS As New DataSet
 
-    Private Sub frm_StuEditP_FormClosed(ByVal sender As System.Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
+    Private Sub KS_StuEditP_FormClosed(ByVal sender As System.Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
         Me.Dispose()
     End Sub
 
-    Private Sub frm_StuEditP_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
+    Private Sub KS_StuEditP_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
         ' A failing query or relation is skipped silently, so the lists may load empty or only
         ' partly.
         On Error Resume Next
