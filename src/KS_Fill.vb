@@ -41,12 +41,12 @@ Friend Class KS_Fill
     End Sub
     Private Sub ROption1_Click(ByVal sender As Object, ByVal e As EventArgs)
         On Error Resume Next
-        Dim obj As RadioButton = CType(sender, RadioButton)
-        If obj.Checked Then
+        Dim clickRdo As RadioButton = sender
+        If clickRdo.Checked Then
             ' The save has to run before N changes, because Fill_Save writes to foundRow, which
             ' still refers to the question on screen.
             Fill_Save()
-            N = obj.Tag
+            N = clickRdo.Tag
             Display_Fill()
         End If
     End Sub

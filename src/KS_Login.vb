@@ -24,7 +24,7 @@ Friend Class KS_Login
     Dim paperID As String
     Dim Exp_Pass As String
     Public Reg_Pass As String
-    Dim Lcoloer As Boolean
+    Dim Lcolor As Boolean
     Private Delegate Sub UDPThread()
     Dim DA_KS As New SqlDataAdapter, KSCmd As New SqlCommand, MyRd As SqlDataReader
 
@@ -198,11 +198,11 @@ Friend Class KS_Login
         Dim IPBegin, IPEnd, UserIP As String
         Dim TempIP() As String
         '建立数据联接
-        Dim DL_strConnection As New SqlConnection
-        DL_strConnection.ConnectionString = KSDLConn.ConnectionString
-        KSCmd = New SqlCommand("select * from V_examroom Where pcID=@pcID", DL_strConnection)
+        Dim DL_Connection As New SqlConnection
+        DL_Connection.ConnectionString = KSDLConn.ConnectionString
+        KSCmd = New SqlCommand("select * from V_examroom Where pcID=@pcID", DL_Connection)
         KSCmd.Parameters.AddWithValue("@pcID", pcID)
-        DL_strConnection.Open()
+        DL_Connection.Open()
         Dim myReader As SqlDataReader = KSCmd.ExecuteReader
 
         TempIP = Split(JQ_IP, ".")
@@ -219,7 +219,7 @@ Friend Class KS_Login
         roomIP = False
 CloseDB:
         myReader.Close()
-        DL_strConnection.Close()
+        DL_Connection.Close()
 
     End Function
 
@@ -625,8 +625,8 @@ CDE:
     End Sub
 
     Private Sub Timer1_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Timer1.Tick
-        Lb_info.ForeColor = IIf(Lcoloer, Color.Blue, Color.PaleVioletRed)
-        Lcoloer = Not Lcoloer
+        Lb_info.ForeColor = IIf(Lcolor, Color.Blue, Color.PaleVioletRed)
+        Lcolor = Not Lcolor
     End Sub
 
     Private Sub Btn_StuEditP_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Btn_StuEditP.Click
