@@ -1,11 +1,9 @@
 Public Class KS_JUD
-#Disable Warning BC42105 ' Function doesn't return a value on all code paths. Are you missing a 'Return' statement?
     ''' <summary>
     ''' Alt+F4 is reported as handled so the student cannot close the exam window by keyboard; with
     ''' ControlBox off, Cmd_Exit is the only way out.
     ''' </summary>
     Protected Overrides Function ProcessCmdKey(ByRef msg As System.Windows.Forms.Message, ByVal keyData As System.Windows.Forms.Keys) As Boolean
-#Enable Warning BC42105 ' Function doesn't return a value on all code paths. Are you missing a 'Return' statement?
         If keyData = (Keys.Alt Or Keys.F4) Then
             Return True
         Else
@@ -120,7 +118,7 @@ SaveErr:
         ROption1(1).Checked = False
         ROption1(2).Checked = False
         ' Appending "" turns DBNull into an empty string, so unanswered rows are skipped.
-        If (foundRow("jud_au") & "").ToString().Length > 0 Then
+        If (foundRow("jud_au") & "").Length > 0 Then
             ROption1(CInt(foundRow("jud_au")) + 1).Checked = True
         End If
 

@@ -137,7 +137,7 @@ Friend Class KS_Login
         Do
             ReceiveBytes = ClientSock.Receive(ServerPoint)
             If Not ReceiveBytes Is Nothing AndAlso ReceiveBytes.Length > 1 Then
-                TStr = Encoding.ASCII.GetString(ReceiveBytes).ToString()
+                TStr = Encoding.ASCII.GetString(ReceiveBytes)
                 Me.Invoke(New UDPThread(AddressOf UDPData))
                 ReceiveBytes = Nothing
             End If

@@ -17,7 +17,6 @@ Partial Class KS_VB
 
         frmKSMsg.Lb_xh.Text = "   " & ZKZH & " " & XM
         Lb_kspath.Text = KS_Path.ToUpper
-        Str1 = ""
         Str1 = IIf(KS_CS = "1", "（自由练习模式）", "（正式考试模式）")
         Me.Text = "ACCESS课程考试系统" & Str1 & "  姓名：" & XM & " 学号：" & ZKZH
 
@@ -50,7 +49,6 @@ Partial Class KS_VB
 
     Private Sub KS_VB_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
         Call Dispose()
-        Exit Sub
     End Sub
 
     Public Sub MNU_ABOUT_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MNU_ABOUT.Click
@@ -60,19 +58,16 @@ Partial Class KS_VB
     Public Sub MNU_CHOICE_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MNU_CHOICE.Click
         If KS_CS = "0" Then KS_Face.Show()
         KS_CHK.ShowDialog()
-        Exit Sub
     End Sub
 
     Public Sub MNU_FILL_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MNU_FILL.Click
         If KS_CS = "0" Then KS_Face.Show()
         KS_Fill.ShowDialog()
-        Exit Sub
     End Sub
 
     Private Sub MNU_JUD_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MNU_JUD.Click
         If KS_CS = "0" Then KS_Face.Show()
         KS_JUD.ShowDialog()
-        Exit Sub
     End Sub
 
     Public Sub MNU_Over_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MNU_Over.Click
@@ -188,7 +183,6 @@ Partial Class KS_VB
         Me.Hide()
         KS_Over.Show()
         Me.Close()
-        Exit Sub
     End Sub
 
     ''' <summary>
@@ -197,7 +191,7 @@ Partial Class KS_VB
     ''' </summary>
     Private Sub RadioButton1_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RadioButton3.CheckedChanged, RadioButton6.CheckedChanged, RadioButton5.CheckedChanged, RadioButton4.CheckedChanged, RadioButton2.CheckedChanged, RadioButton1.CheckedChanged
         Dim radio As RadioButton
-        radio = DirectCast(sender, RadioButton)
+        radio = sender
         Display_INTE(radio.Tag)
     End Sub
 

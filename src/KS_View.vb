@@ -10,7 +10,7 @@ Public Class KS_View
     Dim MyRd As SqlDataReader
     Private Sub KS_View_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
         ' Closing this window, also through Btn_exit, ends the whole program.
-        Application.[Exit]()
+        Application.Exit()
         End '当本窗体关闭时强行退出应用程序
     End Sub
 
