@@ -1,7 +1,7 @@
 Imports System.IO
 Imports AKsxt
 
-''' <summary>Jobs 5-14: the notice, the main window and its timer, answering, the bar, hand-in, grading, results.</summary>
+''' <summary>The exam: the notice, the main window and its timer, answering, the bar, hand-in, grading, results.</summary>
 <Collection("program")>
 Public Class ExamTests
 

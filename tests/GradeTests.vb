@@ -1,7 +1,7 @@
 Imports System.IO
 Imports AKsxt
 
-''' <summary>Jobs 12-14 and the operation questions: KS_Over's marks, the examHisM row, KS_View's lists.</summary>
+''' <summary>Grading after hand-in, the operation questions included: KS_Over's marks, the examHisM row, KS_View's lists.</summary>
 <Collection("program")>
 Public Class GradeTests
 

@@ -1,7 +1,7 @@
 Imports System.IO
 Imports AKsxt
 
-''' <summary>Jobs 1-4: start and connect, look up a student number, register, log in and draw a paper.</summary>
+''' <summary>Start and connect, look up a student number, register, log in and draw a paper.</summary>
 <Collection("program")>
 Public Class LoginTests
 
