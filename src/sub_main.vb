@@ -118,21 +118,7 @@ Module Sub_main
     End Function
 
     Function unZip(ByVal ZipByte() As Byte) As String
-        Dim ms1 As New IO.MemoryStream
-        ms1.Write(ZipByte, 0, ZipByte.Length)
-        ms1.Position = 0
-        Dim Ds1 As New IO.Compression.GZipStream(ms1, IO.Compression.CompressionMode.Decompress, True)
-        Dim buf1(10240000) As Byte
-        Dim Llen As Integer = 0, Rlen As Integer
-        Do
-            Rlen = Ds1.Read(buf1, Llen, buf1.Length - Llen) : Llen += Rlen
-        Loop While Rlen > 0
-        Dim Str1 As String = System.Text.Encoding.Default.GetString(buf1, 0, Llen)
-        Ds1.Close()
-        Ds1.Dispose()
-        ms1.Close()
-        ms1.Dispose()
-        Return Str1
+        Return System.Text.Encoding.Default.GetString(unZipB(ZipByte))
     End Function
 
     Function unZipB(ByVal ZipByte() As Byte) As Byte()
